@@ -540,6 +540,32 @@ Partial Public Class conBeam
 		picL.DrawLine(pen3, x1, y1, x3, y3)
 		pen3.Dispose()
 	End Sub
+	'Ve duong kich thuoc: a horizontal line L px long centred on (x1, y1), a tick at each end and
+	' str1 centred above it. Every caller draws it level (angle0 0 or 180) with kind0 = 1.
+	Private Sub Dimen1(ByVal picL As Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal L As Single, _
+	ByVal str1 As String, ByVal angle0 As Single, ByVal kind0 As Integer)
+		Dim pen3 As New Pen(Color.Black, CSng(1)), f0 As New Font("times new roman", 8, FontStyle.Regular)
+		Dim w0 As Single
+		picL.DrawLine(pen3, x1 - L / 2, y1, x1 + L / 2, y1)
+		picL.DrawLine(pen3, x1 - L / 2, y1 - 4, x1 - L / 2, y1 + 4)
+		picL.DrawLine(pen3, x1 + L / 2, y1 - 4, x1 + L / 2, y1 + 4)
+		w0 = picL.MeasureString(str1, f0).Width
+		picL.DrawString(str1, f0, New SolidBrush(Color.Black), x1 - w0 / 2, y1 - 15)
+		pen3.Dispose()
+		f0.Dispose()
+	End Sub
+	'Mui ten: an arrowhead with its tip at (x1, y1), pointing along angle0 counted anticlockwise on
+	' the screen. At the two arc ends drawMoment0 passes (225 and -45 as DrawArc counts them) that
+	' is the tangent leaving the arc, down-left and down-right.
+	Private Sub DrawArrow(ByVal picL As Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal angle0 As Single, _
+	ByVal kind0 As Integer)
+		Dim pen3 As New Pen(Color.Green, CSng(1)), a0 As Double
+		' The wings run back from the tip, 6 px long and 25 degrees either side of the shaft.
+		a0 = angle0 * PI / 180
+		picL.DrawLine(pen3, CSng(x1 - 6 * Cos(a0 - 0.44)), CSng(y1 + 6 * Sin(a0 - 0.44)), x1, y1)
+		picL.DrawLine(pen3, CSng(x1 - 6 * Cos(a0 + 0.44)), CSng(y1 + 6 * Sin(a0 + 0.44)), x1, y1)
+		pen3.Dispose()
+	End Sub
 	Private Function ckInput0() As Boolean
 		'kiem tra nhap so lieu
 		Dim ck0 As Boolean = False
@@ -555,6 +581,14 @@ Partial Public Class conBeam
 			ck0 = True
 		End If
 		ckInput0 = ck0
+	End Function
+	'True when the text is a number above 0 (E0, Si, Ai, Ii, hi)
+	Private Function ckMore0(ByVal str1 As String) As Boolean
+		ckMore0 = IsNumeric(str1) AndAlso CDbl(str1) > 0
+	End Function
+	'True when the text is a number at or above 0 (X, q0, Xb, Xd)
+	Private Function ckMoreE0(ByVal str1 As String) As Boolean
+		ckMoreE0 = IsNumeric(str1) AndAlso CDbl(str1) >= 0
 	End Function
 	Private Sub bnApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnApply.Click
 		' drawSection0 does not set Ns, Si, Njt or the result arrays itself, so action0 has to run

@@ -441,6 +441,43 @@ Partial Public Class conBeam
         Next
     End Sub
 
+    ''' <summary>
+    ''' Factors the symmetric band matrix in place by Gauss elimination without pivoting. X0 is
+    ''' one-based: X0(i, 1) is the diagonal of row i and X0(i, j) the entry in column i+j-1, up to
+    ''' the band width NB. Only the upper band is kept; the multipliers are read from it again.
+    ''' </summary>
+    Private Sub DeComp0(ByVal N0 As Integer, ByVal NB As Integer, ByVal X0(,) As Double)
+        Dim i, j, k As Integer
+        Dim c0 As Double
+        For k = 1 To N0 - 1
+            For i = k + 1 To Math.Min(k + NB - 1, N0)
+                c0 = X0(k, i - k + 1) / X0(k, 1)
+                For j = i To Math.Min(k + NB - 1, N0)
+                    X0(i, j - i + 1) = X0(i, j - i + 1) - c0 * X0(k, j - k + 1)
+                Next
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Solves with the band factored by DeComp0: d(1..N0) holds the loads on entry and the
+    ''' displacements on return.
+    ''' </summary>
+    Private Sub BackSub0(ByVal N0 As Integer, ByVal NB As Integer, ByVal X0(,) As Double, ByVal d() As Double)
+        Dim i, j, k As Integer
+        For k = 1 To N0 - 1
+            For i = k + 1 To Math.Min(k + NB - 1, N0)
+                d(i) = d(i) - X0(k, i - k + 1) / X0(k, 1) * d(k)
+            Next
+        Next
+        For i = N0 To 1 Step -1
+            For j = i + 1 To Math.Min(i + NB - 1, N0)
+                d(i) = d(i) - X0(i, j - i + 1) * d(j)
+            Next
+            d(i) = d(i) / X0(i, 1)
+        Next
+    End Sub
+
     Private Sub bnUn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnUn.Click
 
         optMetric.Enabled = True : optImp.Enabled = True : txtE0.Enabled = True

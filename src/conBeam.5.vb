@@ -614,6 +614,14 @@ Loop0:
 
     End Sub
 
+    ''' <summary>
+    ''' The value rounded to n0 decimals, as text with no thousands separator, so CSng reads it
+    ''' back. For example, 8910 with 2 gives "8910.00".
+    ''' </summary>
+    Private Function Format0(ByVal x0 As Double, ByVal n0 As Integer) As String
+        Return x0.ToString("F" & n0)
+    End Function
+
     Private Sub ddlLeft_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddlLeft.SelectedIndexChanged
 
         If CheckSupport0() = False Then
@@ -849,6 +857,26 @@ Loop0:
         txtAi.Text = CStr(Ai(i))
         txtIi.Text = CStr(Ii(i))
         txthi.Text = CStr(Hi(i))
+    End Sub
+
+    Private Sub extractLoad0()
+        Dim i As Integer
+
+        i = ddlLoadi.SelectedIndex
+
+        ' A slot past the last load leaves the boxes as they are, so their values can be used to
+        ' add a new load.
+        If i > NLoad - 1 Then
+            Exit Sub
+        End If
+
+        ddlISpan.SelectedIndex = ISpan(i) - 1
+        ddlLType.SelectedIndex = Itype(i) - 1
+        txtPL.Text = CStr(PLi(i))
+        txtq1.Text = CStr(q1i(i))
+        txtq2.Text = CStr(q2i(i))
+        txtXb.Text = CStr(Xbi(i))
+        txtXd.Text = CStr(Xdi(i))
     End Sub
 
 End Class
