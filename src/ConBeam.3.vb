@@ -596,4 +596,14 @@ Partial Public Class conBeam
 		mess0.Text = "" : Call action0()
 		drawSection0()
 	End Sub
+	Private Sub bnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnHelp.Click
+		MessageBox.Show("E0: modulus of elasticity (MPa or ksi)." & vbCrLf & _
+		"X: distance from the left of the point whose value is shown (mm or in.)." & vbCrLf & _
+		"q0: unit weight of the material (kN/m^3 or kips/ft^3); 0 leaves self-weight out." & vbCrLf & _
+		"Supports at Ends: Free, Pin or Fix." & vbCrLf & _
+		"Spans and Loading: pick # and press Add (inserts at #), Update or Delete." & vbCrLf & _
+		"Downward loads are negative. Xb is measured from the left of its span; Xd is the length of a linear load." & vbCrLf & _
+		"Apply solves the beam and locks the inputs; the list beside UnLock shows Input, Deflection, Shear or Moment." & vbCrLf & _
+		"UnLock to edit again.", "Help")
+	End Sub
 End Class

@@ -592,9 +592,22 @@ Loop0:
         show88()
     End Sub
 
+    Private Sub lvLoad_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvLoad.SelectedIndexChanged
+        If lvLoad.SelectedIndices.Count > 0 Then
+            ddlLoadi.SelectedIndex = lvLoad.SelectedIndices(0)
+        End If
+    End Sub
+
     Private Sub ddlBeam_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddlBeam.SelectedIndexChanged
         extractBeam0()
         show88()
+    End Sub
+
+    ' A row picked in the span list picks that span in ddlBeam; show88 rebuilds the list with none.
+    Private Sub lvSpan_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvSpan.SelectedIndexChanged
+        If lvSpan.SelectedIndices.Count > 0 Then
+            ddlBeam.SelectedIndex = lvSpan.SelectedIndices(0)
+        End If
     End Sub
 
     Private Sub ckXX0()
