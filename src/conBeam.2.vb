@@ -487,8 +487,8 @@ Partial Public Class conBeam
         ' A unit weight of zero leaves out self-weight entirely.
         If Math.Abs(q0) > 0 Then
             If optImp.Checked Then
-                ' 16387.064 is the number of cubic millimetres in a cubic inch.
-                q0 = CSng(txtq0.Text) / 16387.064
+                ' A cubic foot holds 1728 cubic inches, so this turns kips/ft^3 into kips/in^3.
+                q0 = CSng(txtq0.Text) / 1728.0
             End If
             For i = 0 To Njt - 2
                 Len0 = getA0(Xjt(i), Xjt(i + 1))

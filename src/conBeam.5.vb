@@ -188,20 +188,20 @@ Partial Public Class conBeam
     ''' </summary>
     Private Sub DeleteBeam0(ByVal i As Integer)
         Dim k As Integer
-        Dim SS(6), AA(6), II(6), HH(6) As Single
+        Dim SS(6), AA(6), II1(6), HH(6) As Single
 
 
         For k = 1 To Ns
             If k < i Then
                 SS(k - 1) = Si(k - 1)
                 AA(k - 1) = Ai(k - 1)
-                II(k - 1) = Ii(k - 1)
+                II1(k - 1) = Ii(k - 1)
                 HH(k - 1) = Hi(k - 1)
             End If
             If k > i Then
                 SS(k - 2) = Si(k - 1)
                 AA(k - 2) = Ai(k - 1)
-                II(k - 2) = Ii(k - 1)
+                II1(k - 2) = Ii(k - 1)
                 HH(k - 2) = Hi(k - 1)
             End If
         Next
@@ -219,7 +219,7 @@ Partial Public Class conBeam
         For k = 1 To Ns
             Si(k - 1) = SS(k - 1)
             Ai(k - 1) = AA(k - 1)
-            Ii(k - 1) = II(k - 1)
+            Ii(k - 1) = II1(k - 1)
             Hi(k - 1) = HH(k - 1)
         Next
 
@@ -233,7 +233,7 @@ Partial Public Class conBeam
     Private Sub addBeam0(ByVal i As Integer, ByVal Si0 As Single, ByVal Ai0 As Single, ByVal Ii0 As Single, ByVal Hi0 As Single)
         Dim k As Integer
         Dim SS(6) As Single
-        Dim AA(6), II(6), HH(6) As Single
+        Dim AA(6), II1(6), HH(6) As Single
 
         If i > Ns Then
             Ns = Ns + 1
@@ -246,19 +246,19 @@ Partial Public Class conBeam
                 If k < i Then
                     SS(k - 1) = Si(k - 1)
                     AA(k - 1) = Ai(k - 1)
-                    II(k - 1) = Ii(k - 1)
+                    II1(k - 1) = Ii(k - 1)
                     HH(k - 1) = Hi(k - 1)
                 End If
                 If Not k < i Then
                     SS(k) = Si(k - 1)
                     AA(k) = Ai(k - 1)
-                    II(k) = Ii(k - 1)
+                    II1(k) = Ii(k - 1)
                     HH(k) = Hi(k - 1)
                 End If
             Next
             SS(i - 1) = Si0
             AA(i - 1) = Ai0
-            II(i - 1) = Ii0
+            II1(i - 1) = Ii0
             HH(i - 1) = Hi0
 
             For k = 1 To Ns + 1
@@ -271,7 +271,7 @@ Partial Public Class conBeam
             For k = 1 To Ns + 1
                 Si(k - 1) = SS(k - 1)
                 Ai(k - 1) = AA(k - 1)
-                Ii(k - 1) = II(k - 1)
+                Ii(k - 1) = II1(k - 1)
                 Hi(k - 1) = HH(k - 1)
             Next
             ' Ns is raised only after the copy, because both loops above depend on the old count.
