@@ -17,6 +17,9 @@ Partial Public Class conBeam
 		Dim i1, j1, k1, x01, d1, d2 As Single
 		Dim k9 As Integer, k01 As Integer
 		
+		' On invalid input nothing is cleared, so the previous picture stays.
+		If Not ckInput0() Then Exit Sub
+		
 		Dim f1 As New Font("times new roman", 8, FontStyle.Regular)
 		Dim f2 As New Font("arial", 10, FontStyle.Bold)
 		Dim f0 As New Font("times new roman", 7, FontStyle.Regular)
@@ -25,9 +28,6 @@ Partial Public Class conBeam
 		Dim p2 As New Pen(Color.Black, 2)
 		Dim p3 As New Pen(Color.Magenta, 1)
 		Dim p4 As New Pen(Color.Red, 2)
-		
-		' On invalid input nothing is cleared, so the previous picture stays.
-		If Not ckInput0() Then Exit Sub
 		
 		k1 = 0
 		For k = 0 To Ns - 1
@@ -312,6 +312,7 @@ Partial Public Class conBeam
 		End If
 		'END ddlShow=3
 		show88()
+		picLL.Dispose()
 		p1.Dispose()
 		p2.Dispose()
 		p3.Dispose()
@@ -344,6 +345,8 @@ Partial Public Class conBeam
 		Else
 			picPlan.DrawString(Format0(Load8, 1) & " in.kips", f0, New SolidBrush(Color.Black), x2 + 5, y2 - 20)
 		End If
+		pen3.Dispose()
+		f0.Dispose()
 		
 	End Sub
 	
@@ -391,6 +394,8 @@ Partial Public Class conBeam
 			picPlan.DrawString(Format0(Load1, 1) & " kips/in.", f0, New SolidBrush(Color.Black), x3 + 2, y3 - 20)
 			picPlan.DrawString(Format0(Load2, 1) & " kips/in.", f0, New SolidBrush(Color.Black), x0 + 2, y0 - 20)
 		End If
+		pen3.Dispose()
+		f0.Dispose()
 		
 	End Sub
 	'load vertical
@@ -415,6 +420,8 @@ Partial Public Class conBeam
 		Else
 			picPlan.DrawString(Format0(Load8, 1) & " kips", f0, New SolidBrush(Color.Black), x2 + 2, y2 - 20)
 		End If
+		pen3.Dispose()
+		f0.Dispose()
 		
 	End Sub
 	Private Sub drawBeam0(ByVal picPlan As Graphics, ByVal k As Single, ByVal Lt As Single, ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal dim0 As Integer)

@@ -235,6 +235,9 @@ Partial Public Class conBeam
                     ' Round is banker's rounding; when a gap is below 1.5*a0, ke becomes 1 and the
                     ' gap is left unsplit.
                     ke = Round(((duLoad(i, j + 1) - duLoad(i, j)) / a0))
+                    ' Pieces that would take the span past the 40-node limit below grow a0 at once,
+                    ' before their points overrun Xadd or the rows of AddPoint0.
+                    If NeSpan1(i) + jup + ke - 1 > 40 Then a0 = a0 * 1.1 : GoTo 200
                     kd = (duLoad(i, j + 1) - duLoad(i, j)) / ke
                     If ke > 1 Then
                         For jt = 1 To ke - 1
@@ -500,12 +503,12 @@ Partial Public Class conBeam
                     P0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) * q0 * 0.000000001 / 2
                     PP0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) * q0 * 0.000000001 / 2
                     M0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 * 0.000000001 / 12
-                    qq0 = Len0 * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 * 0.000000001 / (-12)
+                    qq0 = Len0 * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 * 0.000000001 / 12
                 Else
                     P0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) * q0 / 2
                     PP0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) * q0 / 2
                     M0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 / 12
-                    qq0 = Len0 * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 / (-12)
+                    qq0 = Len0 * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 / 12
                 End If
 
                 jL = findLoad0(i + 1, NpLoad, ILoad)

@@ -174,7 +174,8 @@ Partial Public Class conBeam
         ' once NLoad exceeds 30.
         If NLoad > 30 Or tempi > NLoad + 1 Then
         Else
-            addLoad0(tempi, CInt(ddlISpan.SelectedItem.ToString()), Itype1, CSng(txtPL.Text), CSng(txtq1.Text), CSng(txtq2.Text), CSng(txtXb.Text), CSng(txtXd.Text))
+            ' Only the boxes of the chosen type were checked above, so only those are read.
+            addLoad0(tempi, CInt(ddlISpan.SelectedItem.ToString()), Itype1, If(Itype1 = 3, 0, CSng(txtPL.Text)), If(Itype1 = 3, CSng(txtq1.Text), 0), If(Itype1 = 3, CSng(txtq2.Text), 0), CSng(txtXb.Text), If(Itype1 = 3, CSng(txtXd.Text), 0))
         End If
         updateLoadList0(1)
         show88()

@@ -17,6 +17,11 @@ Public Class LoadTests
     Sub AddUpdateAndDeleteLoads()
         Using f = Open0()
             f.ddlLoadi.SelectedIndex = 2
+            ' A linear load with ends of opposite sign is refused and leaves "Input N/A" in q1 and
+            ' q2, which the moment added next must not read.
+            f.txtq2.Text = "5"
+            f.bnAdd2.PerformClick()
+            Assert.Equal("Input N/A", f.txtq1.Text)
             f.ddlISpan.SelectedIndex = 1
             f.ddlLType.SelectedIndex = 1
             f.txtPL.Text = "15" : f.txtXb.Text = "3000"

@@ -23,6 +23,27 @@ Public Class SolverTests
             Assert.InRange(DMax0(f) / (-10 * L ^ 3 / (3 * EI)), 0.999, 1.001)
             Dim m(,) As Double = Field0(f, "Moment0")
             Assert.InRange(Math.Abs(m(0, 0)) / (10 * L), 0.999, 1.001)
+
+            ' A span 250 times its depth starts past the 40-node limit and is meshed coarser.
+            f.bnUn.PerformClick()
+            f.txthi.Text = "20"
+            f.bnUpdate.PerformClick()
+            f.bnAdd2.PerformClick()
+            f.bnApply.PerformClick()
+            Assert.InRange(DMax0(f) / (-10 * L ^ 3 / (3 * EI)), 0.999, 1.001)
+        End Using
+    End Sub
+
+    ' Self-weight alone, w = Ai q0 = 5690 mm^2 x 78.5 kN/m^3, gives a tip deflection of w L^4/8EI.
+    <Fact>
+    Sub CantileverUnderItsSelfWeight()
+        Using f = OneSpan0()
+            f.ddlRight.SelectedIndex = 0
+            f.ddlLeft.SelectedIndex = 2
+            f.bnDelete2.PerformClick()
+            f.txtq0.Text = "78.5"
+            f.bnApply.PerformClick()
+            Assert.InRange(DMax0(f) / (-5690 * 0.0000000785 * L ^ 4 / (8 * EI)), 0.999, 1.001)
         End Using
     End Sub
 
