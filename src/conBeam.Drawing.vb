@@ -142,7 +142,7 @@ Partial Public Class conBeam
 						
 						Dimen1(picLL, X11 + k0 * x01 / 2, Y11 - 190, x01 * k0, "X= " & CStr(x01), 180, 1)
 						picLL.DrawLine(p4, x5, y5, x6, y6)
-						picLL.DrawArc(New Pen(Color.Red, 2), CSng(x6 - 2), CSng(y6 - 2), CSng(4), CSng(4), 0, CSng(360))
+						picLL.DrawArc(New Pen(Color.Red, 2), x6 - 2, y6 - 2, 4, 4, 0, 360)
 						d2 = Def0(3 * (k + 1) - 2) + (Def0(3 * (k + 2) - 2) - Def0(3 * (k + 1) - 2)) * (x01 - Xjt(k)) / (Xjt(k + 1) - Xjt(k))
 						' Rounding residue is shown as 0 instead of a tiny signed number.
 						If Abs(d2) < 0.000001 Then d2 = 0
@@ -210,7 +210,7 @@ Partial Public Class conBeam
 					
 					Dimen1(picLL, X11 + k0 * x01 / 2, Y11 - 190, x01 * k0, "X= " & CStr(x01), 180, 1)
 					picLL.DrawLine(p4, x5, y5, x6, y6)
-					picLL.DrawArc(New Pen(Color.Red, 2), CSng(x6 - 2), CSng(y6 - 2), CSng(4), CSng(4), 0, CSng(360))
+					picLL.DrawArc(New Pen(Color.Red, 2), x6 - 2, y6 - 2, 4, 4, 0, 360)
 					' This is the straight-line value between Shear0(k, 0) and -Shear0(k, 1); e.g.
 					' 10 and 6 with X halfway give 10 + (-6 - 10) * 0.5 = 2.
 					d2 = Shear0(k, 0) + (-Shear0(k, 1) - Shear0(k, 0)) * (x01 - Xjt(k)) / (Xjt(k + 1) - Xjt(k))
@@ -278,7 +278,7 @@ Partial Public Class conBeam
 					
 					Dimen1(picLL, X11 + k0 * x01 / 2, Y11 - 190, x01 * k0, "X= " & CStr(x01), 180, 1)
 					picLL.DrawLine(p4, x5, y5, x6, y6)
-					picLL.DrawArc(New Pen(Color.Red, 2), CSng(x6 - 2), CSng(y6 - 2), CSng(4), CSng(4), 0, CSng(360))
+					picLL.DrawArc(New Pen(Color.Red, 2), x6 - 2, y6 - 2, 4, 4, 0, 360)
 					d2 = -Moment0(k, 0) + (Moment0(k, 1) + Moment0(k, 0)) * (x01 - Xjt(k)) / (Xjt(k + 1) - Xjt(k))
 					' Metric moments are shown divided by 1000 while imperial ones are shown as
 					' stored, so the zero threshold is tested on the displayed value.
@@ -327,15 +327,15 @@ Partial Public Class conBeam
 		Dim x2, y2, x3, y3 As Single
 		' 10 * 1.414 = 20 * cos 45°, so (x2, y2) and (x3, y3) are the right and left ends of the
 		' 90° arc of radius 20 drawn from 225° to 315°, the upper quarter around the load point.
-		x2 = x1 + 10 * CDbl(1.414) : y2 = y1 - 10 * CDbl(1.414) 'x2, y2: diem cuoi hinh tron
-		x3 = x1 - 10 * CDbl(1.414) : y3 = y1 - 10 * CDbl(1.414)
+		x2 = x1 + 10 * 1.414 : y2 = y1 - 10 * 1.414 'x2, y2: diem cuoi hinh tron
+		x3 = x1 - 10 * 1.414 : y3 = y1 - 10 * 1.414
 		' The sign picks which end gets the arrowhead; the radius line goes to the other end.
 		If Load8 > 0 Then
-			picPlan.DrawArc(pen3, CSng(x1 - 20), CSng(y1 - 20), CSng(40), CSng(40), 225, 90)
+			picPlan.DrawArc(pen3, x1 - 20, y1 - 20, 40, 40, 225, 90)
 			DrawArrow(picPlan, x3, y3, 225, 1)
 			picPlan.DrawLine(pen3, x1, y1, x2, y2)
 		Else
-			picPlan.DrawArc(pen3, CSng(x1 - 20), CSng(y1 - 20), CSng(40), CSng(40), 225, 90)
+			picPlan.DrawArc(pen3, x1 - 20, y1 - 20, 40, 40, 225, 90)
 			DrawArrow(picPlan, x2, y2, -45, 1)
 			picPlan.DrawLine(pen3, x1, y1, x3, y3)
 		End If
@@ -354,7 +354,7 @@ Partial Public Class conBeam
 	Private Sub drawLinear0(ByVal picPlan As Graphics, ByVal x1 As Single, ByVal y1 As Single, _
 	ByVal x2 As Single, ByVal y2 As Single, ByVal Load1 As Single, ByVal Load2 As Single)
 		
-		Dim pen3 As New Pen(Color.Green, CSng(1)), x0, y0, x3, y3, x4, y4, x5, y5 As Single
+		Dim pen3 As New Pen(Color.Green, 1), x0, y0, x3, y3, x4, y4, x5, y5 As Single
 		Dim i As Integer
 		' The larger magnitude gets the full 25 px height and the other end is scaled to it; loads
 		' 2 and 4 give 12.5 px and 25 px.
@@ -373,16 +373,16 @@ Partial Public Class conBeam
 		If Load1 < 0 Or Load2 < 0 Then
 			' 11 arrows cover 10 equal gaps, so both ends of the load get one.
 			For i = 1 To 11
-				picPlan.DrawLine(pen3, CSng(x4), CSng(y4), CSng(x5), CSng(y5))
-				picPlan.DrawLine(pen3, CSng(x4 - 5 * 0.707), CSng(y4 - 5 * 0.707), CSng(x4), CSng(y4))
-				picPlan.DrawLine(pen3, CSng(x4 + 5 * 0.707), CSng(y4 - 5 * 0.707), CSng(x4), CSng(y4))
+				picPlan.DrawLine(pen3, x4, y4, x5, y5)
+				picPlan.DrawLine(pen3, CSng(x4 - 5 * 0.707), CSng(y4 - 5 * 0.707), x4, y4)
+				picPlan.DrawLine(pen3, CSng(x4 + 5 * 0.707), CSng(y4 - 5 * 0.707), x4, y4)
 				x4 = x4 + (x2 - x1) / 10 : x5 = x5 + (x2 - x1) / 10 : y5 = y5 + (y0 - y3) / 10
 			Next
 		Else
 			For i = 1 To 11
-				picPlan.DrawLine(pen3, CSng(x4), CSng(y4), CSng(x5), CSng(y5))
-				picPlan.DrawLine(pen3, CSng(x5 - 5 * 0.707), CSng(y5 + 5 * 0.707), CSng(x5), CSng(y5))
-				picPlan.DrawLine(pen3, CSng(x5 + 5 * 0.707), CSng(y5 + 5 * 0.707), CSng(x5), CSng(y5))
+				picPlan.DrawLine(pen3, x4, y4, x5, y5)
+				picPlan.DrawLine(pen3, CSng(x5 - 5 * 0.707), CSng(y5 + 5 * 0.707), x5, y5)
+				picPlan.DrawLine(pen3, CSng(x5 + 5 * 0.707), CSng(y5 + 5 * 0.707), x5, y5)
 				x4 = x4 + (x2 - x1) / 10 : x5 = x5 + (x2 - x1) / 10 : y5 = y5 + (y0 - y3) / 10
 			Next i
 		End If
@@ -400,7 +400,7 @@ Partial Public Class conBeam
 	End Sub
 	'load vertical
 	Private Sub drawVertical0(ByVal picPlan As Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal Load8 As Single)
-		Dim pen3 As New Pen(Color.Green, CSng(1)), x2 As Single, y2 As Single, x3 As Single, y3 As Single, f0 As New Font("times new roman", 8, FontStyle.Italic)
+		Dim pen3 As New Pen(Color.Green, 1), x2 As Single, y2 As Single, x3 As Single, y3 As Single, f0 As New Font("times new roman", 8, FontStyle.Italic)
 		x2 = x1 : y2 = y1 - 25
 		picPlan.DrawLine(pen3, x1, y1, x2, y2)
 		If Load8 > 0 Then
@@ -497,10 +497,10 @@ Partial Public Class conBeam
 	'Ve thanh phan Gối
 	Private Sub drawGan(ByVal picL As Graphics, ByVal k0 As Single, ByVal L As Single, ByVal x1 As Single, ByVal y1 As Single)
 		
-		Dim pen3 As New Pen(Color.Blue, CSng(2)), x2, y2, xh, yh As Single
+		Dim pen3 As New Pen(Color.Blue, 2), x2, y2, xh, yh As Single
 		' A circle of diameter 6 rests on the beam, with a 12 px stem down to a 12 px base.
 		x2 = x1 : y2 = y1 + 6 : xh = x2 : yh = y2 + 12
-		picL.DrawArc(New Pen(Color.Blue, CSng(2)), x2 - 3, y1, CSng(6), CSng(6), CSng(0), CSng(360))
+		picL.DrawArc(New Pen(Color.Blue, 2), x2 - 3, y1, 6, 6, 0, 360)
 		picL.DrawLine(pen3, x2, y2, xh, yh)
 		picL.DrawLine(pen3, xh, yh, xh - 6, yh)
 		picL.DrawLine(pen3, xh, yh, xh + 6, yh)
@@ -509,7 +509,7 @@ Partial Public Class conBeam
 	'Ve thanh phan chong lat (goi co dinh)
 	Private Sub drawTri(ByVal picL As Graphics, ByVal k0 As Single, ByVal L As Single, ByVal x1 As Single, _
 						ByVal y1 As Single)
-		Dim pen3 As New Pen(Color.Blue, CSng(2)), x2, y2, x3, y3 As Single
+		Dim pen3 As New Pen(Color.Blue, 2), x2, y2, x3, y3 As Single
 		k0 = CSng(k0 * 0.45)
 		x2 = x1 - 10 : y2 = y1 + 10 : x3 = x1 + 10 : y3 = y2
 		picL.DrawLine(pen3, x2, y2, x1, y1)
@@ -520,7 +520,7 @@ Partial Public Class conBeam
 	'Ve thanh phan ngam
 	Private Sub drawFix(ByVal picL As Graphics, ByVal k0 As Single, ByVal L As Single, _
 	ByVal x2 As Single, ByVal y2 As Single, ByVal str1 As String)
-		Dim pen3 As New Pen(Color.Blue, CSng(2)), x1, y1, x3, y3 As Single, k As Integer
+		Dim pen3 As New Pen(Color.Blue, 2), x1, y1, x3, y3 As Single, k As Integer
 		Dim x01, y01, x02, y02 As Single
 		' Symbol size follows L * k0. Callers pass the total length with k0 ≈ 667 / L, so the
 		' half-height stays near 7.4 px and the hatch spacing near 2.8 px whatever the beam
@@ -551,7 +551,7 @@ Partial Public Class conBeam
 	' str1 centred above it. Every caller draws it level (angle0 0 or 180) with kind0 = 1.
 	Private Sub Dimen1(ByVal picL As Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal L As Single, _
 	ByVal str1 As String, ByVal angle0 As Single, ByVal kind0 As Integer)
-		Dim pen3 As New Pen(Color.Black, CSng(1)), f0 As New Font("times new roman", 8, FontStyle.Regular)
+		Dim pen3 As New Pen(Color.Black, 1), f0 As New Font("times new roman", 8, FontStyle.Regular)
 		Dim w0 As Single
 		picL.DrawLine(pen3, x1 - L / 2, y1, x1 + L / 2, y1)
 		picL.DrawLine(pen3, x1 - L / 2, y1 - 4, x1 - L / 2, y1 + 4)
@@ -566,7 +566,7 @@ Partial Public Class conBeam
 	' is the tangent leaving the arc, down-left and down-right.
 	Private Sub DrawArrow(ByVal picL As Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal angle0 As Single, _
 	ByVal kind0 As Integer)
-		Dim pen3 As New Pen(Color.Green, CSng(1)), a0 As Double
+		Dim pen3 As New Pen(Color.Green, 1), a0 As Double
 		' The wings run back from the tip, 6 px long and 25 degrees either side of the shaft.
 		a0 = angle0 * PI / 180
 		picL.DrawLine(pen3, CSng(x1 - 6 * Cos(a0 - 0.44)), CSng(y1 + 6 * Sin(a0 - 0.44)), x1, y1)
