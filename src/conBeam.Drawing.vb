@@ -22,7 +22,6 @@ Partial Public Class conBeam
 		
 		Dim f1 As New Font("times new roman", 8, FontStyle.Regular)
 		Dim f2 As New Font("arial", 10, FontStyle.Bold)
-		Dim f0 As New Font("times new roman", 7, FontStyle.Regular)
 		
 		Dim p1 As New Pen(Color.Green, 1)
 		Dim p2 As New Pen(Color.Black, 2)
@@ -319,7 +318,6 @@ Partial Public Class conBeam
 		p4.Dispose()
 		f1.Dispose()
 		f2.Dispose()
-		f0.Dispose()
 	End Sub
 	'load Couple
 	Private Sub drawMoment0(ByVal picPlan As Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal Load8 As Single)

@@ -283,19 +283,14 @@ Partial Public Class conBeam
     End Sub
 
     Private Sub updateLoadSpanList0()
-        Dim N As Integer
         Dim j As Integer
-        Dim temps As String
-
-        N = Ns
 
         ddlISpan.Items.Clear()
 
 
-        For j = 0 To N - 1
+        For j = 0 To Ns - 1
 
-            temps = (CStr(j + 1))
-            ddlISpan.Items.Add(temps)
+            ddlISpan.Items.Add(CStr(j + 1))
 
         Next
 
@@ -305,7 +300,6 @@ Partial Public Class conBeam
 
     Private Sub updateBeamList0(ByVal j As Integer)
         Dim i, N As Integer
-        Dim temps As String
 
         If j = 1 Then
             N = Ns + 1
@@ -328,8 +322,7 @@ Partial Public Class conBeam
         ' for adding a span.
         For i = 0 To 5
 
-            temps = (CStr(i + 1))
-            ddlBeam.Items.Add(temps)
+            ddlBeam.Items.Add(CStr(i + 1))
 
         Next i
 

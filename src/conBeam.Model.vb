@@ -180,15 +180,14 @@ Partial Public Class conBeam
 
     Private Sub getNeElement()
         Dim a0, hmin As Single
-        Dim ihmin As Integer
         Const nuLoad As Integer = 500
         Dim duLoad(6, nuLoad) As Single
         Dim NeSpan1(6) As Integer
-        Dim Xadd(500) As Single
+        Dim Xadd(nuLoad) As Single
         Dim jup As Integer
         Dim Xbegin(6) As Single
-        Dim j, k, jt, ke As Integer
-        Dim kd, qd As Single
+        Dim j, jt, ke As Integer
+        Dim kd As Single
 
         'Use Beam Generator, always in mm, kN 
         'Average element length over the smallest element length
@@ -341,13 +340,9 @@ Partial Public Class conBeam
     End Function
     Private Sub DealLoad0()
         Dim Xbegin(6) As Single
-        Dim Xjt1, Xjt2, Len0, Q1, Q2, P0, M0, V0, q11, q22 As Single
+        Dim Len0, P0, M0, q11, q22 As Single
         Dim Len1, Len2 As Single
-        Dim j, jt, ke, jL As Integer
-        Dim Str(1) As String
-        Dim Qd(2, 1) As Double
-        Dim QdI(2, 1) As Integer
-        Dim Check1, Check2 As String
+        Dim j, jL As Integer
         Dim PP0 As Single
         Dim qq0 As Single
 
@@ -631,7 +626,7 @@ Partial Public Class conBeam
     ''' is rewritten.
     ''' </summary>
     Private Function AddPoint0(x0 As Single, i As Integer, Ne() As Integer, Array0(,) As Single) As Boolean
-        Dim AddPoint, check0 As Boolean
+        Dim AddPoint As Boolean
         Const NuLoad As Integer = 100
         Dim Array1(6, NuLoad) As Single
         Dim k2 As Integer

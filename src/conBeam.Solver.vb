@@ -651,7 +651,6 @@ Partial Public Class conBeam
 
         Dim i As Integer
         Dim jj As Integer
-        Dim dls As String
 
         If (j = 1) Then
             'add load
@@ -671,8 +670,7 @@ Partial Public Class conBeam
 
         ' The list always offers positions 1 to 30, whatever NLoad is, and the first is selected.
         For i = 0 To 29
-            dls = CType(i + 1, String)
-            ddlLoadi.Items.Add(dls)
+            ddlLoadi.Items.Add(CStr(i + 1))
         Next
 
         ddlLoadi.SelectedIndex = 0
