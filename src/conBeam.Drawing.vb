@@ -310,7 +310,7 @@ Partial Public Class conBeam
 			Next k
 		End If
 		'END ddlShow=3
-		show88()
+		showLists0()
 		picLL.Dispose()
 		p1.Dispose()
 		p2.Dispose()

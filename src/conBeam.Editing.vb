@@ -17,7 +17,7 @@ Partial Public Class conBeam
 
         If Itype1 = 1 Or Itype1 = 2 Then
             If Not IsNumeric(txtPL.Text) Then
-                show88()
+                showLists0()
                 txtPL.Text = "Input N/A"
                 Exit Sub
             End If
@@ -25,19 +25,19 @@ Partial Public Class conBeam
 
         If Itype1 = 3 Then
             If Not IsNumeric(txtq1.Text) Then
-                show88()
+                showLists0()
                 txtq1.Text = "Input N/A"
                 Exit Sub
             End If
             If Not IsNumeric(txtq2.Text) Then
-                show88()
+                showLists0()
                 txtq2.Text = "Input N/A"
                 Exit Sub
             End If
             ' Both end intensities of a distributed load must share a sign. Zero at either end is
             ' allowed, since the product is then 0.
             If CSng(txtq1.Text) * CSng(txtq2.Text) < 0.0 Then
-                show88()
+                showLists0()
                 txtq1.Text = "Input N/A"
                 txtq2.Text = "Input N/A"
                 Exit Sub
@@ -45,28 +45,28 @@ Partial Public Class conBeam
         End If
 
         If Not ckMoreE0(txtXb.Text) Then
-            show88()
+            showLists0()
             txtXb.Text = "Input N/A"
             Exit Sub
         End If
 
         ' The load start position must lie within the length of the chosen span.
         If CSng(txtXb.Text) > Si(CInt(ddlISpan.SelectedItem.ToString()) - 1) Then
-            show88()
+            showLists0()
             txtXb.Text = "Input N/A"
             Exit Sub
         End If
 
         If Itype1 = 3 Then
             If Not ckMoreE0(txtXd.Text) Then
-                show88()
+                showLists0()
                 txtXd.Text = "Input N/A"
                 Exit Sub
             End If
             ' A distributed load must also end within the span, so Xb + Xd <= span length. For
             ' example, 5000 >= 1000 + 2000 passes.
             If CSng(txtXd.Text) + CSng(txtXb.Text) > Si(CInt(ddlISpan.SelectedItem.ToString()) - 1) Then
-                show88()
+                showLists0()
                 txtXd.Text = "Input N/A"
                 Exit Sub
             End If
@@ -102,7 +102,7 @@ Partial Public Class conBeam
         End If
 
         updateLoadList0(3)
-        show88()
+        showLists0()
         drawSection0()
     End Sub
 
@@ -119,7 +119,7 @@ Partial Public Class conBeam
 
         If Itype1 = 1 Or Itype1 = 2 Then
             If Not IsNumeric(txtPL.Text) Then
-                show88()
+                showLists0()
                 txtPL.Text = "Input N/A"
                 Exit Sub
             End If
@@ -127,17 +127,17 @@ Partial Public Class conBeam
 
         If Itype1 = 3 Then
             If Not IsNumeric(txtq1.Text) Then
-                show88()
+                showLists0()
                 txtq1.Text = "Input N/A"
                 Exit Sub
             End If
             If Not IsNumeric(txtq2.Text) Then
-                show88()
+                showLists0()
                 txtq2.Text = "Input N/A"
                 Exit Sub
             End If
             If CSng(txtq1.Text) * CSng(txtq2.Text) < 0.0 Then
-                show88()
+                showLists0()
                 txtq1.Text = "Input N/A"
                 txtq2.Text = "Input N/A"
                 Exit Sub
@@ -145,25 +145,25 @@ Partial Public Class conBeam
         End If
 
         If Not ckMoreE0(txtXb.Text) Then
-            show88()
+            showLists0()
             txtXb.Text = "Input N/A"
             Exit Sub
         End If
 
         If CSng(txtXb.Text) > Si(CInt(ddlISpan.SelectedItem.ToString()) - 1) Then
-            show88()
+            showLists0()
             txtXb.Text = "Input N/A"
             Exit Sub
         End If
 
         If Itype1 = 3 Then
             If Not ckMoreE0(txtXd.Text) Then
-                show88()
+                showLists0()
                 txtXd.Text = "Input N/A"
                 Exit Sub
             End If
             If CSng(txtXd.Text) + CSng(txtXb.Text) > Si(CInt(ddlISpan.SelectedItem.ToString()) - 1) Then
-                show88()
+                showLists0()
                 txtXd.Text = "Input N/A"
                 Exit Sub
             End If
@@ -178,7 +178,7 @@ Partial Public Class conBeam
             addLoad0(tempi, CInt(ddlISpan.SelectedItem.ToString()), Itype1, If(Itype1 = 3, 0, CSng(txtPL.Text)), If(Itype1 = 3, CSng(txtq1.Text), 0), If(Itype1 = 3, CSng(txtq2.Text), 0), CSng(txtXb.Text), If(Itype1 = 3, CSng(txtXd.Text), 0))
         End If
         updateLoadList0(1)
-        show88()
+        showLists0()
         drawSection0()
     End Sub
 
@@ -369,7 +369,7 @@ Loop0:
             bnApply.Enabled = True
             mess0.Text = ""
         End If
-        show88()
+        showLists0()
         drawSection0()
 
     End Sub
@@ -377,32 +377,32 @@ Loop0:
     Private Sub bnUpdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnUpdate.Click
         Dim k As Integer
         If Not ckMore0(txtSi.Text) Then
-            show88()
+            showLists0()
             txtSi.Text = "Input N/A"
             Exit Sub
         End If
 
         If Not ckMore0(txtAi.Text) Then
-            show88()
+            showLists0()
             txtAi.Text = "Input N/A"
             Exit Sub
         End If
 
         If Not ckMore0(txtIi.Text) Then
-            show88()
+            showLists0()
             txtIi.Text = "Input N/A"
             Exit Sub
         End If
 
         If Not ckMore0(txthi.Text) Then
-            show88()
+            showLists0()
             txthi.Text = "Input N/A"
             Exit Sub
         End If
 
         ' A span must be at least twice its depth. For example, h = 300 requires S >= 600.
         If CSng(txtSi.Text) < 2.0 * CSng(txthi.Text) Then
-            show88()
+            showLists0()
             txtSi.Text = "Input N/A"
             Exit Sub
         End If
@@ -438,7 +438,7 @@ Loop0:
             bnApply.Enabled = True
             mess0.Text = ""
         End If
-        show88()
+        showLists0()
         drawSection0()
 
     End Sub
@@ -447,31 +447,31 @@ Loop0:
         Dim k As Integer
 
         If Not ckMore0(txtSi.Text) Then
-            show88()
+            showLists0()
             txtSi.Text = "Input N/A"
             Exit Sub
         End If
 
         If Not ckMore0(txtAi.Text) Then
-            show88()
+            showLists0()
             txtAi.Text = "Input N/A"
             Exit Sub
         End If
 
         If Not ckMore0(txtIi.Text) Then
-            show88()
+            showLists0()
             txtIi.Text = "Input N/A"
             Exit Sub
         End If
 
         If Not ckMore0(txthi.Text) Then
-            show88()
+            showLists0()
             txthi.Text = "Input N/A"
             Exit Sub
         End If
 
         If CSng(txtSi.Text) < 2.0 * CSng(txthi.Text) Then
-            show88()
+            showLists0()
             txtSi.Text = "Input N/A"
             Exit Sub
         End If
@@ -500,14 +500,14 @@ Loop0:
             bnApply.Enabled = True
             mess0.Text = ""
         End If
-        show88()
+        showLists0()
         drawSection0()
 
     End Sub
 
     Private Sub ddlLType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddlLType.SelectedIndexChanged
         showLType0()
-        show88()
+        showLists0()
     End Sub
 
     Private Sub showLType0()
@@ -583,7 +583,7 @@ Loop0:
     Private Sub ddlLoadi_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddlLoadi.SelectedIndexChanged
 
         extractLoad0()
-        show88()
+        showLists0()
     End Sub
 
     Private Sub lvLoad_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvLoad.SelectedIndexChanged
@@ -594,10 +594,10 @@ Loop0:
 
     Private Sub ddlBeam_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddlBeam.SelectedIndexChanged
         extractBeam0()
-        show88()
+        showLists0()
     End Sub
 
-    ' A row picked in the span list picks that span in ddlBeam; show88 rebuilds the list with none.
+    ' A row picked in the span list picks that span in ddlBeam; showLists0 rebuilds the list with none.
     Private Sub lvSpan_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvSpan.SelectedIndexChanged
         If lvSpan.SelectedIndices.Count > 0 Then
             ddlBeam.SelectedIndex = lvSpan.SelectedIndices(0)
@@ -768,7 +768,7 @@ Loop0:
             Hi(i) = Format0(Hi(i) * 25.4, 0)
         Next i
 
-        show88()
+        showLists0()
     End Sub
 
     Private Sub mmTOin()
@@ -829,7 +829,7 @@ Loop0:
             Hi(i) = Format0(Hi(i) / 25.4, 2)
         Next i
 
-        show88()
+        showLists0()
 
     End Sub
 

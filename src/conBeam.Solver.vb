@@ -46,7 +46,7 @@ Partial Public Class conBeam
         ' load views are redrawn.
         If (NLoad < 1 And Math.Abs(CType(txtq0.Text, Single)) < 0.000001) Then
             'no loading
-            show88()
+            showLists0()
             mess0.Text = "no loading ..."
             Exit Sub
         End If
@@ -490,10 +490,10 @@ Partial Public Class conBeam
         ddlLType.Enabled = True : ddlLeft.Enabled = True : ddlRight.Enabled = True
 
         txtPL.Enabled = True : txtq1.Enabled = True : txtq2.Enabled = True
-        txtXb.Enabled = True : txtXd.Enabled = True : bnUn.Visible = False : mess0.Text = "" : showLType0() : show88()
+        txtXb.Enabled = True : txtXd.Enabled = True : bnUn.Visible = False : mess0.Text = "" : showLType0() : showLists0()
     End Sub
 
-    Private Sub show88()
+    Private Sub showLists0()
         Call showLV0()
         Call showLV2()
     End Sub
@@ -687,7 +687,7 @@ Partial Public Class conBeam
             DeleteLoad0(i)
         End If
         Call updateLoadList0(3)
-        Call show88()
+        Call showLists0()
         Call drawSection0()
     End Sub
 
