@@ -427,10 +427,10 @@ Partial Public Class conBeam
 		'k: he so quy mo 1 mm ~ k Lt; Lt: total length of beam
 		'(x1, y1), (x2, y2): toa do dau and cuoi cua hinh ve cua dam
 		Dim i As Integer, x0, y0 As Single
-		Dim Itype0 As Integer
-		' Itype0 = 1 puts drawTri at the left end in place of the ddlLeft choice; Itype0 = 2 puts
+		Dim IHoriz As Integer
+		' IHoriz = 1 puts drawTri at the left end in place of the ddlLeft choice; IHoriz = 2 puts
 		' it at the second support, or at the right end when there is one span.
-		Itype0 = getIHoriz() 'vi tri cong xon: phai, trai hoac 2 at
+		IHoriz = getIHoriz() 'vi tri cong xon: phai, trai hoac 2 at
 		If dim0 > 0 Then
 			x0 = x1 : y0 = y1
 			For i = 0 To Ns - 1
@@ -442,10 +442,10 @@ Partial Public Class conBeam
 		x0 = x1 : y0 = y1
 		If Ns > 1 Then
 			' Interior supports always use drawGan; the right end of a multi-span beam always
-			' follows ddlRight, whatever Itype0 is.
+			' follows ddlRight, whatever IHoriz is.
 			For i = 0 To Ns - 1
 				If i = 0 Then 'nhip dau
-					If Itype0 = 1 Then 'chi o cuoi ben trai moi xem xet duoc lieu tai canh tren phai hay duoi trai
+					If IHoriz = 1 Then 'chi o cuoi ben trai moi xem xet duoc lieu tai canh tren phai hay duoi trai
 						drawTri(picPlan, k, Lt, x0, y0)
 					Else
 						' Index 2 draws drawFix, index 1 drawGan, and any other index draws
@@ -457,7 +457,7 @@ Partial Public Class conBeam
 						End If
 					End If
 				Else 'nhip thu 2 tro ve sau
-					If Itype0 = 2 And i = 1 Then 'chu y cac nhip truoc do la Span(i-1)
+					If IHoriz = 2 And i = 1 Then 'chu y cac nhip truoc do la Span(i-1)
 						drawTri(picPlan, k, Lt + Si(0) * k, x0, y0) 'canh cua dau nhip thu 2 se tang len Span(0)*k
 					Else
 						drawGan(picPlan, k, Lt, x0, y0)
@@ -471,7 +471,7 @@ Partial Public Class conBeam
 				drawGan(picPlan, k, Lt, x2, y2)
 			End If
 		Else 'chi 1 nhip
-			If Itype0 = 1 Then 'chi o cuoi ben trai moi xem xet duoc lieu tai canh tren phai hay duoi trai
+			If IHoriz = 1 Then 'chi o cuoi ben trai moi xem xet duoc lieu tai canh tren phai hay duoi trai
 				drawTri(picPlan, k, Lt, x0, y0)
 			Else
 				If ddlLeft.SelectedIndex = 2 Then
@@ -480,7 +480,7 @@ Partial Public Class conBeam
 					drawGan(picPlan, k, Lt, x0, y0)
 				End If
 			End If
-			If Itype0 = 2 Then
+			If IHoriz = 2 Then
 				drawTri(picPlan, k, Lt, x2, y2)
 			Else
 				If ddlRight.SelectedIndex = 2 Then

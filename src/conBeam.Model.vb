@@ -340,11 +340,11 @@ Partial Public Class conBeam
     End Function
     Private Sub DealLoad0()
         Dim Xbegin(6) As Single
-        Dim Len0, P0, M0, q11, q22 As Single
+        Dim Len0, ae, P0, M0, q11, q22 As Single
         Dim Len1, Len2 As Single
         Dim j, jL As Integer
         Dim PP0 As Single
-        Dim qq0 As Single
+        Dim MM0 As Single
 
         For i = 0 To Ns - 1
             Xbegin(i) = 0
@@ -427,16 +427,16 @@ Partial Public Class conBeam
                             ' and 3/20 of the triangle, right end 7/20; moments are L²/12 plus
                             ' L²/30 on the left and L²/12 plus L²/20 on the right, with the
                             ' opposite sign. The 0.001 turns kN/m into kN/mm. Example: q=-10 kN/m,
-                            ' L=200 mm gives P0=PP0=-1 kN, M0=-33.33 kN.mm, qq0=+33.33 kN.mm.
+                            ' L=200 mm gives P0=PP0=-1 kN, M0=-33.33 kN.mm, MM0=+33.33 kN.mm.
                             P0 = q11 * Len0 * 0.001 / 2 + 3 * (q22 - q11) * Len0 * 0.001 / 20
                             PP0 = q11 * Len0 * 0.001 / 2 + 7 * (q22 - q11) * Len0 * 0.001 / 20
                             M0 = q11 * Len0 ^ 2 * 0.001 / 12 + (q22 - q11) * Len0 ^ 2 * 0.001 / 30
-                            qq0 = -1 * q11 * Len0 ^ 2 * 0.001 / 12 - (q22 - q11) * Len0 ^ 2 * 0.001 / 20
+                            MM0 = -1 * q11 * Len0 ^ 2 * 0.001 / 12 - (q22 - q11) * Len0 ^ 2 * 0.001 / 20
                         Else
                             P0 = q11 * Len0 / 2 + 3 * (q22 - q11) * Len0 / 20
                             PP0 = q11 * Len0 / 2 + 7 * (q22 - q11) * Len0 / 20
                             M0 = q11 * Len0 ^ 2 / 12 + (q22 - q11) * Len0 ^ 2 / 30
-                            qq0 = -1 * q11 * Len0 ^ 2 / 12 - (q22 - q11) * Len0 ^ 2 / 20
+                            MM0 = -1 * q11 * Len0 ^ 2 / 12 - (q22 - q11) * Len0 ^ 2 / 20
                         End If
                         jL = findLoad0(i + 1, NpLoad, ILoad)
                         If jL >= 0 Then
@@ -451,10 +451,10 @@ Partial Public Class conBeam
                         jL = findLoad0(i + 2, NpLoad, ILoad)
                         If jL >= 0 Then
                             PLoad(jL, 0) = PLoad(jL, 0) + PP0
-                            PLoad(jL, 1) = PLoad(jL, 1) + qq0
+                            PLoad(jL, 1) = PLoad(jL, 1) + MM0
                         Else
                             PLoad(NpLoad, 0) = PLoad(NpLoad, 0) + PP0
-                            PLoad(NpLoad, 1) = PLoad(NpLoad, 1) + qq0
+                            PLoad(NpLoad, 1) = PLoad(NpLoad, 1) + MM0
                             ILoad(NpLoad) = i + 2
                             NpLoad = NpLoad + 1
                         End If
@@ -466,12 +466,12 @@ Partial Public Class conBeam
                             PLoadE(jL, 0) = PLoadE(jL, 0) + P0
                             PLoadE(jL, 1) = PLoadE(jL, 1) + M0
                             PLoadE(jL, 2) = PLoadE(jL, 2) + PP0
-                            PLoadE(jL, 3) = PLoadE(jL, 3) + qq0
+                            PLoadE(jL, 3) = PLoadE(jL, 3) + MM0
                         Else
                             PLoadE(NPLoadE, 0) = PLoadE(NPLoadE, 0) + P0
                             PLoadE(NPLoadE, 1) = PLoadE(NPLoadE, 1) + M0
                             PLoadE(NPLoadE, 2) = PLoadE(NPLoadE, 2) + PP0
-                            PLoadE(NPLoadE, 3) = PLoadE(NPLoadE, 3) + qq0
+                            PLoadE(NPLoadE, 3) = PLoadE(NPLoadE, 3) + MM0
                             ILoadE(NPLoadE) = i + 1
                             NPLoadE = NPLoadE + 1
                         End If
@@ -489,21 +489,21 @@ Partial Public Class conBeam
                 q0 = CSng(txtq0.Text) / 1728.0
             End If
             For i = 0 To Njt - 2
-                Len0 = getA0(Xjt(i), Xjt(i + 1))
+                ae = getA0(Xjt(i), Xjt(i + 1))
                 If optMetric.Checked Then
                     ' Element weight is A*L*q0; in metric mm² times mm times kN/m³ times 1e-9
                     ' gives kN. Example: A=5690, L=200, q0=78.5 gives 0.0893 kN, with half at each
                     ' end and end moments of -/+0.0893*200/12 = -/+1.49 kN.mm. The minus sign
                     ' points it the same way as the sample loads.
-                    P0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) * q0 * 0.000000001 / 2
-                    PP0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) * q0 * 0.000000001 / 2
-                    M0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 * 0.000000001 / 12
-                    qq0 = Len0 * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 * 0.000000001 / 12
+                    P0 = -1 * ae * (Xjt(i + 1) - Xjt(i)) * q0 * 0.000000001 / 2
+                    PP0 = -1 * ae * (Xjt(i + 1) - Xjt(i)) * q0 * 0.000000001 / 2
+                    M0 = -1 * ae * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 * 0.000000001 / 12
+                    MM0 = ae * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 * 0.000000001 / 12
                 Else
-                    P0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) * q0 / 2
-                    PP0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) * q0 / 2
-                    M0 = -1 * Len0 * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 / 12
-                    qq0 = Len0 * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 / 12
+                    P0 = -1 * ae * (Xjt(i + 1) - Xjt(i)) * q0 / 2
+                    PP0 = -1 * ae * (Xjt(i + 1) - Xjt(i)) * q0 / 2
+                    M0 = -1 * ae * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 / 12
+                    MM0 = ae * (Xjt(i + 1) - Xjt(i)) ^ 2 * q0 / 12
                 End If
 
                 jL = findLoad0(i + 1, NpLoad, ILoad)
@@ -519,10 +519,10 @@ Partial Public Class conBeam
                 jL = findLoad0(i + 2, NpLoad, ILoad)
                 If jL >= 0 Then
                     PLoad(jL, 0) = PLoad(jL, 0) + PP0
-                    PLoad(jL, 1) = PLoad(jL, 1) + qq0
+                    PLoad(jL, 1) = PLoad(jL, 1) + MM0
                 Else
                     PLoad(NpLoad, 0) = PLoad(NpLoad, 0) + PP0
-                    PLoad(NpLoad, 1) = PLoad(NpLoad, 1) + qq0
+                    PLoad(NpLoad, 1) = PLoad(NpLoad, 1) + MM0
                     ILoad(NpLoad) = i + 2
                     NpLoad = NpLoad + 1
                 End If
@@ -532,12 +532,12 @@ Partial Public Class conBeam
                     PLoadE(jL, 0) = PLoadE(jL, 0) + P0
                     PLoadE(jL, 1) = PLoadE(jL, 1) + M0
                     PLoadE(jL, 2) = PLoadE(jL, 2) + PP0
-                    PLoadE(jL, 3) = PLoadE(jL, 3) + qq0
+                    PLoadE(jL, 3) = PLoadE(jL, 3) + MM0
                 Else
                     PLoadE(NPLoadE, 0) = PLoadE(NPLoadE, 0) + P0
                     PLoadE(NPLoadE, 1) = PLoadE(NPLoadE, 1) + M0
                     PLoadE(NPLoadE, 2) = PLoadE(NPLoadE, 2) + PP0
-                    PLoadE(NPLoadE, 3) = PLoadE(NPLoadE, 3) + qq0
+                    PLoadE(NPLoadE, 3) = PLoadE(NPLoadE, 3) + MM0
                     ILoadE(NPLoadE) = i + 1
                     NPLoadE = NPLoadE + 1
                 End If

@@ -34,7 +34,7 @@ Partial Public Class conBeam
 
         Dim i, j, k, l As Integer
         Dim xj1, yj1, xj2, yj2, ae, Le, ie As Single
-        Dim n10, n20, Px10, PY10 As Single
+        Dim V10, M10, V20, M20 As Single
         Dim jx As Integer
         Dim Xz(6) As Single
 
@@ -271,30 +271,30 @@ Partial Public Class conBeam
             ' come out without the transposed matrix.
             MUL8(KL0, Tr0, 6, 6, 6, KL1)
 
-            n10 = 0
-            n20 = 0
-            Px10 = 0
-            PY10 = 0
+            V10 = 0
+            M10 = 0
+            V20 = 0
+            M20 = 0
 
             ' Fixed-end forces for element l are subtracted from the stiffness result. If several
             ' PLoadE rows name the same element, the last one is used.
             For k = 0 To NPLoadE - 1
                 If (ILoadE(k) = l) Then
-                    n10 = PLoadE(k, 0)
-                    n20 = PLoadE(k, 1)
-                    Px10 = PLoadE(k, 2)
-                    PY10 = PLoadE(k, 3)
+                    V10 = PLoadE(k, 0)
+                    M10 = PLoadE(k, 1)
+                    V20 = PLoadE(k, 2)
+                    M20 = PLoadE(k, 3)
                 End If
             Next
             ' Column 0 holds the start (joint i) shear and moment; column 1 holds the end (joint
             ' j) values.
-            Shear0(l - 1, 0) = KL1(1, 0) * Def0(3 * i - 3) + KL1(1, 1) * Def0(3 * i - 2) + KL1(1, 2) * Def0(3 * i - 1) + KL1(1, 3) * Def0(3 * j - 3) + KL1(1, 4) * Def0(3 * j - 2) + KL1(1, 5) * Def0(3 * j - 1) - n10
+            Shear0(l - 1, 0) = KL1(1, 0) * Def0(3 * i - 3) + KL1(1, 1) * Def0(3 * i - 2) + KL1(1, 2) * Def0(3 * i - 1) + KL1(1, 3) * Def0(3 * j - 3) + KL1(1, 4) * Def0(3 * j - 2) + KL1(1, 5) * Def0(3 * j - 1) - V10
 
-            Moment0(l - 1, 0) = KL1(2, 0) * Def0(3 * i - 3) + KL1(2, 1) * Def0(3 * i - 2) + KL1(2, 2) * Def0(3 * i - 1) + KL1(2, 3) * Def0(3 * j - 3) + KL1(2, 4) * Def0(3 * j - 2) + KL1(2, 5) * Def0(3 * j - 1) - n20
+            Moment0(l - 1, 0) = KL1(2, 0) * Def0(3 * i - 3) + KL1(2, 1) * Def0(3 * i - 2) + KL1(2, 2) * Def0(3 * i - 1) + KL1(2, 3) * Def0(3 * j - 3) + KL1(2, 4) * Def0(3 * j - 2) + KL1(2, 5) * Def0(3 * j - 1) - M10
 
-            Shear0(l - 1, 1) = KL1(4, 0) * Def0(3 * i - 3) + KL1(4, 1) * Def0(3 * i - 2) + KL1(4, 2) * Def0(3 * i - 1) + KL1(4, 3) * Def0(3 * j - 3) + KL1(4, 4) * Def0(3 * j - 2) + KL1(4, 5) * Def0(3 * j - 1) - Px10
+            Shear0(l - 1, 1) = KL1(4, 0) * Def0(3 * i - 3) + KL1(4, 1) * Def0(3 * i - 2) + KL1(4, 2) * Def0(3 * i - 1) + KL1(4, 3) * Def0(3 * j - 3) + KL1(4, 4) * Def0(3 * j - 2) + KL1(4, 5) * Def0(3 * j - 1) - V20
 
-            Moment0(l - 1, 1) = KL1(5, 0) * Def0(3 * i - 3) + KL1(5, 1) * Def0(3 * i - 2) + KL1(5, 2) * Def0(3 * i - 1) + KL1(5, 3) * Def0(3 * j - 3) + KL1(5, 4) * Def0(3 * j - 2) + KL1(5, 5) * Def0(3 * j - 1) - PY10
+            Moment0(l - 1, 1) = KL1(5, 0) * Def0(3 * i - 3) + KL1(5, 1) * Def0(3 * i - 2) + KL1(5, 2) * Def0(3 * i - 1) + KL1(5, 3) * Def0(3 * j - 3) + KL1(5, 4) * Def0(3 * j - 2) + KL1(5, 5) * Def0(3 * j - 1) - M20
 
         Next
 
