@@ -4,13 +4,6 @@ Option Explicit On
 Partial Public Class conBeam
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-
-#End Region
-
-
-
     ''' <summary>
     ''' Solves the beam by the stiffness method. Each joint has three DOFs: 3j-3 axial, 3j-2
     ''' vertical and 3j-1 rotation. The 901-sized arrays limit Njt to 300.
